@@ -4,7 +4,7 @@
 Public Class Site
 	Implements IDisposable
 
-	Public ReadOnly Server As Process
+	Private ReadOnly Server As Process
 	Public ReadOnly Client As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False}) With {.BaseAddress = New Uri("http://127.0.0.1:8080/")}
 
 	Public Sub New()
